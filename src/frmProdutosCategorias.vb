@@ -29,18 +29,18 @@ Public Class frmProdutosCategorias
         Dim objDados As New ProdutosCategorias
         Dim objNWConn As OleDbConnection
         Dim daPrimaria As OleDbDataAdapter
-        Dim daVenda As OleDbDataAdapter
+        Dim daProdutos As OleDbDataAdapter
         Dim strProvider As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=d:\teste\Northwind.mdb"
         Dim strSqlPrimaria As String = "Select * From Categories"
-        Dim strSqlVenda As String = "Select * From Products"
+        Dim strSqlProdutos As String = "Select * From Products"
         Try
             objNWConn = New OleDbConnection(strProvider)
             daPrimaria = New OleDbDataAdapter(strSqlPrimaria, objNWConn)
-            daVenda = New OleDbDataAdapter(strSqlVenda, objNWConn)
+            daProdutos = New OleDbDataAdapter(strSqlProdutos, objNWConn)
             ' Fill opens and closes the connection itself when it finds it closed. The names
             ' "Categories" and "Products" must match the dataset tables the report is bound to.
             daPrimaria.Fill(objDados, "Categories")
-            daVenda.Fill(objDados, "Products")
+            daProdutos.Fill(objDados, "Products")
             Dim objRPT As New rptProdutosCategorias
             ' The report takes its rows from the filled dataset, so both tables must be filled
             ' before this call.
