@@ -108,8 +108,6 @@ End Class
 
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
         ' Returning Nothing supplies no custom key.
-        Dim key As String
-        key = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class
